@@ -21,13 +21,18 @@ Public Class SerializationTests
         Return p.PropertyType.IsGenericType AndAlso GetType(IList).IsAssignableFrom(p.PropertyType)
     End Function
 
+    ''' <summary>A list item that is a business object, filled and checked member by member.</summary>
+    Private Shared Function IsObject(type As Type) As Boolean
+        Return type.IsClass AndAlso type IsNot GetType(String)
+    End Function
+
     Private Shared Sub Fill(obj As Object)
         For Each p In Members(obj.GetType())
             If IsList(p) Then
                 Dim list = CType(Activator.CreateInstance(p.PropertyType), IList)
                 Dim itemType = p.PropertyType.GetGenericArguments()(0)
-                Dim item = If(itemType.IsClass AndAlso itemType IsNot GetType(String), Activator.CreateInstance(itemType), SampleValue(itemType, 1, fixed:=True))
-                If itemType.IsClass AndAlso itemType IsNot GetType(String) Then Fill(item)
+                Dim item = If(IsObject(itemType), Activator.CreateInstance(itemType), SampleValue(itemType, 1, fixed:=True))
+                If IsObject(itemType) Then Fill(item)
                 list.Add(item)
                 p.SetValue(obj, list)
             Else
@@ -41,7 +46,7 @@ Public Class SerializationTests
             Dim value = p.GetValue(obj)
             If IsList(p) Then
                 Dim item = Assert.Single(CType(value, IList))
-                If item.GetType().IsClass AndAlso TypeOf item IsNot String Then Check(item, path & "." & p.Name)
+                If IsObject(item.GetType()) Then Check(item, path & "." & p.Name)
             ElseIf TypeOf value Is Byte() Then
                 Assert.Equal(CType(Expected(p), Byte()), CType(value, Byte()))
             Else
