@@ -488,6 +488,7 @@ Partial Public Class BenefitFamilyConvertor
 
     Private Sub UpdatetableStateFIRow(ByVal row As CS.BenefitFamilyDataset.StateFIRow, ByVal obj As StateFI)
         row.ID = obj.ID
+        row.ReportingFINr = obj.ReportingFINr
         row.InsertStfpID = obj.InsertStfpID
         If obj.isNew Then
             row.InsertDt = DateTime.UtcNow

@@ -14,7 +14,7 @@ Module TestData
     ''' <summary>Read on load but not written by the save, as the convertors are written.</summary>
     Public ReadOnly NotWritten As String() = {"SFIFoodItem", "FIFoodItem", "AppointmentHistoryReadOnly", "ARFD4", "ARFE2",
         "Breastfeeding", "IncomeFamily.CardNr", "EBTAdjustmentTransaction.UniqueNr", "EBTRemoteIssuance.RemoteRefNr",
-        "EBTUniqueIssuance.UniqueIssuanceNr", "StateFI.ReportingFINr", "InsertDt", "ModifyDt"}
+        "EBTUniqueIssuance.UniqueIssuanceNr", "InsertDt", "ModifyDt"}
 
     Public Function IsNotWritten(name As String) As Boolean
         Return NotWritten.Contains(name, StringComparer.OrdinalIgnoreCase)
