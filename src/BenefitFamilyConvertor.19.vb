@@ -233,6 +233,14 @@ Partial Public Class BenefitFamilyConvertor
      BreastfeedingList.Add(obj)
    Next
  End Sub
+
+ Private Sub DeletetableBreastfeedingRow( _
+         ByVal rows() As Datasets.BenefitFamilyDataset.BreastfeedingRow)
+
+   For Each row As Datasets.BenefitFamilyDataset.BreastfeedingRow In rows
+     row.Delete()
+   Next
+ End Sub
 #End Region
 #Region " FMAlias "
  Private Sub LoadFMAlias( _

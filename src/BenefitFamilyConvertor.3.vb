@@ -315,6 +315,7 @@ Partial Public Class BenefitFamilyConvertor
             Dim row As BenefitFamilyDataset.ParticipantRow
             row = tableParticipant.FindByID(obj.ID)
             If row Is Nothing = False Then
+                DeletetableBreastfeedingRow(row.GetBreastfeedingRows())
                 DeletetableParticipantScannedDocumentRow(row.GetParticipantScannedDocumentRows())
                 DeletetableInterviewPregnantRow(row.GetInterviewPregnantRows())
                 DeletetableInterviewPPBFRow(row.GetInterviewPPBFRows())
@@ -361,6 +362,7 @@ Partial Public Class BenefitFamilyConvertor
     ''' </summary>
     Private Sub DeletetableParticipantRow(ByVal rows As BenefitFamilyDataset.ParticipantRow())
         For Each row As BenefitFamilyDataset.ParticipantRow In rows
+            DeletetableBreastfeedingRow(row.GetBreastfeedingRows())
             DeletetableParticipantScannedDocumentRow(row.GetParticipantScannedDocumentRows())
             DeletetableInterviewPregnantRow(row.GetInterviewPregnantRows())
             DeletetableInterviewPPBFRow(row.GetInterviewPPBFRows())

@@ -43,6 +43,22 @@ Public Class BenefitFamilyConvertorTests
     End Sub
 
     <Fact>
+    Public Sub DeletingAParticipantOrItsMemberDeletesItsBreastfeedingRows()
+        Dim ds = RowsEach(Of BenefitFamilyDataset)(2)
+        Dim entity = Load(ds)
+        Dim member = entity.BenefitFamilyList(0).FamilyMemberList(0)
+        member.ParticipantDeletedList.AddRange(member.ParticipantList)
+        member.ParticipantList.Clear()
+        Dim family = entity.BenefitFamilyList(1)
+        family.FamilyMemberDeletedList.AddRange(family.FamilyMemberList)
+        family.FamilyMemberList.Clear()
+
+        Save(ds, entity)
+
+        Assert.All(ds.Breastfeeding.Rows.Cast(Of DataRow)(), Sub(row) Assert.Equal(DataRowState.Deleted, row.RowState))
+    End Sub
+
+    <Fact>
     Public Sub NullColumnsLoadAsTheCommentsSayAndSaveBackAsNull()
         Dim ds As New BenefitFamilyDataset()
         Dim family = AddRow(ds.BenefitFamily, "HomePhoneAreaCd", Nothing, "HomePhoneNr", Nothing, "Educator_ID", Nothing, "DoNotCallIn", Nothing)
