@@ -11,7 +11,7 @@ Partial Public Class BenefitFamilyConvertor
     Private Sub UpdatetableEBTAdjustmentTransactionRow(ByVal row As BenefitFamilyDataset.EBTAdjustmentTransactionRow, ByVal obj As EBTAdjustmentTransaction)
         row.ID = obj.ID
 
-        ' Guid.Empty stands for "no link": LoadEBTAdjustmentFood turns a null column into
+        ' Guid.Empty stands for "no link": LoadEBTAdjustmentTransaction turns a null column into
         ' Guid.Empty, and this turns Guid.Empty back into null. A missing value and an empty Guid
         ' both store as null.
         If (obj.EBTC_ID.HasValue) Then
